@@ -22,7 +22,7 @@ Public Class Form1
                     If nLenA <= 0 Then Exit Do
                     ' The bound is an upper index, so a full chunk is 65536 bytes and the last
                     ' chunk is exactly the remainder. For 100000 bytes that is 65536, then 34464.
-                    Dim aBuffer(IIf(nLenA < 65535, nLenA - 1, 65535)) As Byte
+                    Dim aBuffer(IIf(nLenA < 65536, nLenA - 1, 65535)) As Byte
                     Dim lCount As Long
                     For lCount = 0 To aBuffer.Length - 1
                         aBuffer(lCount) = 255
@@ -50,7 +50,7 @@ Public Class Form1
                     nLenA = FileLen - .Position
                     If nLenA <= 0 Then Exit Do
                     ' Same chunking as MakeWhite: 65536-byte chunks, then the remainder.
-                    Dim aBuffer(IIf(nLenA < 65535, nLenA - 1, 65535)) As Byte
+                    Dim aBuffer(IIf(nLenA < 65536, nLenA - 1, 65535)) As Byte
                     Dim lCount As Long
                     For lCount = 0 To aBuffer.Length - 1
                         aBuffer(lCount) = 0
@@ -81,7 +81,7 @@ Public Class Form1
                     nLenA = FileLen - .Position
                     If nLenA <= 0 Then Exit Do
                     ' Same chunking as MakeWhite; each chunk gets fresh random bytes.
-                    Dim aBuffer(IIf(nLenA < 65535, nLenA - 1, 65535)) As Byte
+                    Dim aBuffer(IIf(nLenA < 65536, nLenA - 1, 65535)) As Byte
                     oRandom.NextBytes(aBuffer)
                     pHandleA.Write(aBuffer, 0, aBuffer.Length)
                 Loop
@@ -223,8 +223,8 @@ Public Class Form1
                 Dim nLen As Long = nMAXleng - RR_FileData_A.Position
                 If nLen <= 0 Then Exit Do
                 '読み込み用配列設定
-                Dim FileBytedata As Byte() = New Byte(IIf(nLen < 65535, nLen - 1, 65535)) {}
-                Dim FileBytedata_B As Byte() = New Byte(IIf(nLen < 65535, nLen - 1, 65535)) {}
+                Dim FileBytedata As Byte() = New Byte(IIf(nLen < 65536, nLen - 1, 65535)) {}
+                Dim FileBytedata_B As Byte() = New Byte(IIf(nLen < 65536, nLen - 1, 65535)) {}
                 '読み込み
                 RR_FileData_A.Read(FileBytedata, 0, FileBytedata.Length)
                 RR_FileData_B.Read(FileBytedata_B, 0, FileBytedata_B.Length)

@@ -143,6 +143,7 @@ Public Class Form1
             pBitmap.Save(S_File)
             pBitmap.Dispose()
             G.Dispose()
+            Return True
         Catch ex As Exception
             MsgBox(ex.ToString)
             Return False
@@ -194,6 +195,7 @@ Public Class Form1
             pBitmap.Save(S_File)
             pBitmap.Dispose()
             G.Dispose()
+            Return True
         Catch ex As Exception
             MsgBox(ex.ToString)
             Return False
@@ -240,6 +242,7 @@ Public Class Form1
             RR_FileData_A.Close()
             RR_FileData_B.Close()
             RS_FileData.Close()
+            Return True
         Catch ex As Exception
             MsgBox(ex.ToString)
             Return False

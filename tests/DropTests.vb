@@ -1,0 +1,95 @@
+Imports System.Reflection
+
+Public Class DropTests
+    Private Shared Function CallPrivate(f As SyraDex.Form1, name As String, ParamArray args As Object()) As Object
+        Return GetType(SyraDex.Form1).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, args)
+    End Function
+
+    Private Shared Function TempFile(data As Byte()) As String
+        Dim path As String = IO.Path.GetTempFileName()
+        File.WriteAllBytes(path, data)
+        Return path
+    End Function
+
+    Private Shared Function Counting(length As Integer) As Byte()
+        Return Enumerable.Range(0, length).Select(Function(i) CByte((i * 7) Mod 256)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub GreyBitmapOneBytePerPixel()
+        Dim data = Counting(10000)
+        Dim input = TempFile(data)
+        Dim output = IO.Path.GetTempFileName()
+        Using f As New SyraDex.Form1
+            Assert.True(CallPrivate(f, "DrowA", input, output))
+        End Using
+        Using bmp As New Bitmap(output)
+            Assert.Equal(New Size(100, 100), bmp.Size)
+            For x = 0 To 98
+                Assert.Equal(Color.FromArgb(data(x), data(x), data(x)).ToArgb(), bmp.GetPixel(x, 0).ToArgb())
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ColourBitmapThreeBytesPerPixel()
+        Dim data = Counting(30000)
+        Dim input = TempFile(data)
+        Dim output = IO.Path.GetTempFileName()
+        Using f As New SyraDex.Form1
+            Assert.True(CallPrivate(f, "DrowB", input, output))
+        End Using
+        Using bmp As New Bitmap(output)
+            Assert.Equal(New Size(100, 100), bmp.Size)
+            Assert.Equal(Color.FromArgb(data(0), data(1), data(2)).ToArgb(), bmp.GetPixel(0, 0).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub XorIsAsLongAsShorterAndReversible()
+        Dim a = Counting(10), b = New Byte() {1, 2, 3, 200, 5, 6, 255}
+        Dim fileA = TempFile(a), fileB = TempFile(b)
+        Dim output = IO.Path.GetTempFileName()
+        Dim back = IO.Path.GetTempFileName()
+        Using f As New SyraDex.Form1
+            Assert.True(CallPrivate(f, "DrowC", fileA, fileB, output))
+            Assert.Equal(a.Take(7).Select(Function(x, i) CByte(x Xor b(i))), File.ReadAllBytes(output))
+            Assert.True(CallPrivate(f, "DrowC", output, fileB, back))
+            Assert.Equal(a.Take(7), File.ReadAllBytes(back))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub XorOfAFileWithItselfWritesNothing()
+        Dim fileA = TempFile(Counting(10))
+        Dim output = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())
+        Using f As New SyraDex.Form1
+            Assert.False(CallPrivate(f, "DrowC", fileA, fileA, output))
+        End Using
+        Assert.False(File.Exists(output))
+    End Sub
+
+    <Fact>
+    Public Sub XorDropOfOneFileOpensNoDialog()
+        Using f As New SyraDex.Form1
+            ' With no dialog to open, reaching it would throw.
+            GetType(SyraDex.Form1).GetField("_SaveFileDialog1", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(f, Nothing)
+            Dim drop As New DataObject(DataFormats.FileDrop, New String() {TempFile(Counting(10))})
+            CallPrivate(f, "Label3_DragDrop", f, New DragEventArgs(drop, 0, 0, 0, DragDropEffects.All, DragDropEffects.None))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DragEnterAcceptsOnlyFiles()
+        Using f As New SyraDex.Form1
+            For Each handler In {"Label1_DragEnter", "Label2_DragEnter", "Label3_DragEnter"}
+                Dim fileDrag As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {"a"}), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+                Dim textDrag As New DragEventArgs(New DataObject(DataFormats.Text, "a"), 0, 0, 0, DragDropEffects.All, DragDropEffects.Copy)
+                CallPrivate(f, handler, f, fileDrag)
+                CallPrivate(f, handler, f, textDrag)
+                Assert.Equal(DragDropEffects.Copy, fileDrag.Effect)
+                Assert.Equal(DragDropEffects.None, textDrag.Effect)
+            Next
+        End Using
+    End Sub
+End Class

@@ -56,6 +56,9 @@ Public Class DropTests
             Assert.Equal(a.Take(7).Select(Function(x, i) CByte(x Xor b(i))), File.ReadAllBytes(output))
             Assert.True(CallPrivate(f, "DrowC", output, fileB, back))
             Assert.Equal(a.Take(7), File.ReadAllBytes(back))
+            ' Exactly 65535 owed bytes make one chunk of that length.
+            Assert.True(CallPrivate(f, "DrowC", TempFile(Counting(65535)), TempFile(Counting(70000)), output))
+            Assert.Equal(65535L, New FileInfo(output).Length)
         End Using
     End Sub
 

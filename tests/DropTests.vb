@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class DropTests
     Private Shared Function CallPrivate(f As SyraDex.Form1, name As String, ParamArray args As Object()) As Object
         Return GetType(SyraDex.Form1).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, args)

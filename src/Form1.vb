@@ -129,11 +129,11 @@ Public Class Form1
                     R_SetColor = Color.FromArgb(R_FileBytedata(nCount), R_FileBytedata(nCount), R_FileBytedata(nCount))
                     pBitmap.SetPixel(x, y, R_SetColor)
                     x += 1
-                    ' Exit Do leaves both loops, so drawing ends as soon as y reaches the last
-                    ' row, and bytes after that point stay unread.
-                    If nCount = R_FileBytedata.Length OrElse y = Level - 1 Then Exit Do
-                    ' Rows wrap when x reaches Level - 1.
-                    If x = Level - 1 Then
+                    ' Exit Do leaves both loops, so drawing ends once the last row is full,
+                    ' and bytes after that point stay unread.
+                    If nCount = R_FileBytedata.Length OrElse (y = Level - 1 AndAlso x = Level) Then Exit Do
+                    ' Rows wrap when x reaches Level, after the last column is drawn.
+                    If x = Level Then
                         x = 0
                         y += 1
                     End If
@@ -184,8 +184,8 @@ Public Class Form1
                     R_SetColor = Color.FromArgb(FileBytedata(nCount), FileBytedata(nCount + 1), FileBytedata(nCount + 2))
                     pBitmap.SetPixel(x, y, R_SetColor)
                     x += 1
-                    If nCount > FileBytedata.Length - 3 OrElse y = Level - 1 Then Exit Do
-                    If x = Level - 1 Then
+                    If nCount > FileBytedata.Length - 3 OrElse (y = Level - 1 AndAlso x = Level) Then Exit Do
+                    If x = Level Then
                         x = 0
                         y += 1
                     End If

@@ -23,8 +23,9 @@ Public Class DropTests
         End Using
         Using bmp As New Bitmap(output)
             Assert.Equal(New Size(100, 100), bmp.Size)
-            For x = 0 To 98
-                Assert.Equal(Color.FromArgb(data(x), data(x), data(x)).ToArgb(), bmp.GetPixel(x, 0).ToArgb())
+            ' Rows are full width and the last row is drawn too.
+            For i = 0 To 9999
+                Assert.Equal(Color.FromArgb(data(i), data(i), data(i)).ToArgb(), bmp.GetPixel(i Mod 100, i \ 100).ToArgb())
             Next
         End Using
     End Sub
@@ -39,7 +40,9 @@ Public Class DropTests
         End Using
         Using bmp As New Bitmap(output)
             Assert.Equal(New Size(100, 100), bmp.Size)
-            Assert.Equal(Color.FromArgb(data(0), data(1), data(2)).ToArgb(), bmp.GetPixel(0, 0).ToArgb())
+            For i = 0 To 9999
+                Assert.Equal(Color.FromArgb(data(3 * i), data(3 * i + 1), data(3 * i + 2)).ToArgb(), bmp.GetPixel(i Mod 100, i \ 100).ToArgb())
+            Next
         End Using
     End Sub
 

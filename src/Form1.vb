@@ -140,7 +140,7 @@ Public Class Form1
                 Next
             Loop
             RR_File.Close()
-            pBitmap.Save(S_File)
+            pBitmap.Save(S_File, Imaging.ImageFormat.Bmp)
             pBitmap.Dispose()
             G.Dispose()
             Return True
@@ -192,7 +192,7 @@ Public Class Form1
                 Next
             Loop
             RR_File.Close()
-            pBitmap.Save(S_File)
+            pBitmap.Save(S_File, Imaging.ImageFormat.Bmp)
             pBitmap.Dispose()
             G.Dispose()
             Return True

@@ -13,15 +13,18 @@ Public Class DropTests
         Return Enumerable.Range(0, length).Select(Function(i) CByte((i * 7) Mod 256)).ToArray()
     End Function
 
+    Private Shared Function Drawn(method As String, data As Byte()) As Bitmap
+        Dim output = IO.Path.GetTempFileName()
+        Using f As New SyraDex.Form1
+            Assert.True(CallPrivate(f, method, TempFile(data), output))
+        End Using
+        Return New Bitmap(output)
+    End Function
+
     <Fact>
     Public Sub GreyBitmapOneBytePerPixel()
         Dim data = Counting(10000)
-        Dim input = TempFile(data)
-        Dim output = IO.Path.GetTempFileName()
-        Using f As New SyraDex.Form1
-            Assert.True(CallPrivate(f, "DrowA", input, output))
-        End Using
-        Using bmp As New Bitmap(output)
+        Using bmp = Drawn("DrowA", data)
             Assert.Equal(New Size(100, 100), bmp.Size)
             ' Rows are full width and the last row is drawn too.
             For i = 0 To 9999
@@ -33,12 +36,7 @@ Public Class DropTests
     <Fact>
     Public Sub ColourBitmapThreeBytesPerPixel()
         Dim data = Counting(30000)
-        Dim input = TempFile(data)
-        Dim output = IO.Path.GetTempFileName()
-        Using f As New SyraDex.Form1
-            Assert.True(CallPrivate(f, "DrowB", input, output))
-        End Using
-        Using bmp As New Bitmap(output)
+        Using bmp = Drawn("DrowB", data)
             Assert.Equal(New Size(100, 100), bmp.Size)
             For i = 0 To 9999
                 Assert.Equal(Color.FromArgb(data(3 * i), data(3 * i + 1), data(3 * i + 2)).ToArgb(), bmp.GetPixel(i Mod 100, i \ 100).ToArgb())

@@ -94,7 +94,7 @@ Public Class Form1
     End Function
 
     '1つのバイト配列をモノクロビットマップ化
-    Private Function DrowA(ByVal R_File As String, ByVal S_File As String) As Boolean
+    Private Function DrawMonochromeBitmap(ByVal R_File As String, ByVal S_File As String) As Boolean
         Try
 
             '読み込み用ストリーム
@@ -150,7 +150,7 @@ Public Class Form1
         End Try
     End Function
     '1つのバイト配列をカラービットマップ化
-    Private Function DrowB(ByVal R_File As String, ByVal S_File As String) As Boolean
+    Private Function DrawColorBitmap(ByVal R_File As String, ByVal S_File As String) As Boolean
         Try
             '読み込み用ストリーム
             Dim RR_File As New IO.FileStream(R_File, IO.FileMode.Open, IO.FileAccess.Read)
@@ -203,7 +203,7 @@ Public Class Form1
     End Function
   
     '2つのファイルをXORする
-    Private Function DrowC(ByVal R_FileA As String, ByVal R_FileB As String, ByVal S_File As String) As Boolean
+    Private Function XorFiles(ByVal R_FileA As String, ByVal R_FileB As String, ByVal S_File As String) As Boolean
 
         Try
             ' The two inputs must differ and the output must be neither input, because the output
@@ -266,7 +266,7 @@ Public Class Form1
             S_FileName = .FileName
         End With
 
-        DrowB(R_FileName, S_FileName)
+        DrawColorBitmap(R_FileName, S_FileName)
     End Sub
     'ドラッグ時対応(1つ目)
     Private Sub Label1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Label1.DragEnter
@@ -296,7 +296,7 @@ Public Class Form1
             S_FileName = .FileName
         End With
 
-        DrowA(R_FileName, S_FileName)
+        DrawMonochromeBitmap(R_FileName, S_FileName)
     End Sub
     'ドラッグ時対応(2つ目)
     Private Sub Label2_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Label2.DragEnter
@@ -327,7 +327,7 @@ Public Class Form1
             .ShowDialog()
             S_FileName = .FileName
         End With
-        DrowC(R_FileNameA, R_FileNameB, S_FileName)
+        XorFiles(R_FileNameA, R_FileNameB, S_FileName)
     End Sub
     'ドラッグ時対応(3つ目)
     Private Sub Label3_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Label3.DragEnter

@@ -24,7 +24,7 @@ Public Class DropTests
     <Fact>
     Public Sub GreyBitmapOneBytePerPixel()
         Dim data = Counting(10000)
-        Using bmp = Drawn("DrowA", data)
+        Using bmp = Drawn("DrawMonochromeBitmap", data)
             Assert.Equal(New Size(100, 100), bmp.Size)
             ' Rows are full width and the last row is drawn too.
             For i = 0 To 9999
@@ -36,7 +36,7 @@ Public Class DropTests
     <Fact>
     Public Sub ColourBitmapThreeBytesPerPixel()
         Dim data = Counting(30000)
-        Using bmp = Drawn("DrowB", data)
+        Using bmp = Drawn("DrawColorBitmap", data)
             Assert.Equal(New Size(100, 100), bmp.Size)
             For i = 0 To 9999
                 Assert.Equal(Color.FromArgb(data(3 * i), data(3 * i + 1), data(3 * i + 2)).ToArgb(), bmp.GetPixel(i Mod 100, i \ 100).ToArgb())
@@ -51,12 +51,12 @@ Public Class DropTests
         Dim output = IO.Path.GetTempFileName()
         Dim back = IO.Path.GetTempFileName()
         Using f As New SyraDex.Form1
-            Assert.True(CallPrivate(f, "DrowC", fileA, fileB, output))
+            Assert.True(CallPrivate(f, "XorFiles", fileA, fileB, output))
             Assert.Equal(a.Take(7).Select(Function(x, i) CByte(x Xor b(i))), File.ReadAllBytes(output))
-            Assert.True(CallPrivate(f, "DrowC", output, fileB, back))
+            Assert.True(CallPrivate(f, "XorFiles", output, fileB, back))
             Assert.Equal(a.Take(7), File.ReadAllBytes(back))
             ' Exactly 65535 owed bytes make one chunk of that length.
-            Assert.True(CallPrivate(f, "DrowC", TempFile(Counting(65535)), TempFile(Counting(70000)), output))
+            Assert.True(CallPrivate(f, "XorFiles", TempFile(Counting(65535)), TempFile(Counting(70000)), output))
             Assert.Equal(65535L, New FileInfo(output).Length)
         End Using
     End Sub
@@ -66,7 +66,7 @@ Public Class DropTests
         Dim fileA = TempFile(Counting(10))
         Dim output = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())
         Using f As New SyraDex.Form1
-            Assert.False(CallPrivate(f, "DrowC", fileA, fileA, output))
+            Assert.False(CallPrivate(f, "XorFiles", fileA, fileA, output))
         End Using
         Assert.False(File.Exists(output))
     End Sub

@@ -159,7 +159,7 @@ Public Class Form1
             '色の設定用変数
             Dim R_SetColor As Color
             'ビットマップ生成関連
-            Dim Level As Integer = CInt(Int(Math.Sqrt(Int(RR_File.Length) / 3)))
+            Dim Level As Integer = CInt(Int(Math.Sqrt(RR_File.Length / 3)))
             ' Three bytes per pixel, so the side is floor(sqrt(length / 3)); 30000 bytes gives
             ' 100×100.
             Dim pBitmap As New Bitmap(Level, Level)

@@ -316,7 +316,7 @@ Public Class Form1
         If UBound(e.Data.GetData(DataFormats.FileDrop)) <> 1 Then Exit Sub
         Dim files As Object = e.Data.GetData(DataFormats.FileDrop)
         Dim R_FileNameA As String = files(0)
-        Dim R_FileNameB As String = e.Data.GetData(DataFormats.FileDrop)(1)
+        Dim R_FileNameB As String = files(1)
         Dim S_FileName As String
 
         With SaveFileDialog1
